@@ -44,12 +44,13 @@ Public Class EDITFORM
 
         Else
             ' Drops the last four characters (the ".txt" extension), then scans back to the last
-            ' "\" to keep only the bare file name. Example: "C:\cogs\door.txt" becomes "door".
+            ' path separator of the running system to keep only the bare file name. Example:
+            ' "C:\cogs\door.txt" on Windows and "/levels/cogs/door.txt" elsewhere become "door".
             FTEXT = Mid(OPENDIALOG.FileName, 1, Len(OPENDIALOG.FileName) - 4)
             FTEXTLEN = Len(FTEXT)
 
             For i = 1 To Len(FTEXT)
-                If Mid(FTEXT, FTEXTLEN, 1) = "\" Then
+                If Mid(FTEXT, FTEXTLEN, 1) = IO.Path.DirectorySeparatorChar Then
                     DUMMYSpace = FTEXTLEN
                     DateiText = Mid(FTEXT, DUMMYSpace + 1, Len(FTEXT) - DUMMYSpace)
                     Exit For
