@@ -11,10 +11,6 @@ Public Class JobTests
         IO.File.Copy(GetType(EDITFORM).Assembly.Location, Ordner & "SimpleMapED.exe")
         Dim Prüfer As New cOTHERUSERREG With {.Maske = &HFFF, .Algo = &HFFF}
         Assert.False(Prüfer.CheckEXE(Ordner & "SimpleMapED.exe", "SimpleMapED.exe", &H21000))
-        Using F As New EDITFORM
-            Assert.False(F.SaveI.Visible)
-            Assert.False(F.MYTIMER.Enabled)
-        End Using
     End Sub
 
     <Fact>

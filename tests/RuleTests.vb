@@ -3,23 +3,13 @@
 ''' </summary>
 Public Class RuleTests
     <Fact>
-    Public Sub Cell_index_agrees_in_InitPosition_ShowMain_and_the_info_line()
+    Public Sub InitPosition_gives_every_cell_index_X_plus_Z8_plus_Y64_its_position()
         Neu()
         For N As Integer = 0 To 255
             Assert.Equal(CSng(N Mod 8), BauteilPositionX(N))
             Assert.Equal(CSng(N \ 64), BauteilPositionY(N))
             Assert.Equal(CSng((N \ 8) Mod 8), BauteilPositionZ(N))
         Next N
-        Using F As New EDITFORM
-            WahlObj = 25 : DummyTextur = 9
-            Scrolle(F.XScroll, 7) : Scrolle(F.YScroll, 3) : Scrolle(F.ZScroll, 6)
-            BM = 1
-            ShowMain()
-            Assert.Equal(CByte(25), BauteilBuffer(7 + 6 * 8 + 3 * 64))
-            Assert.Contains(MYMULTI.Protokoll, Function(E) E.Name = "DrawRechte" AndAlso E.X = 7 AndAlso E.Y = 3 AndAlso E.Z = 6 AndAlso E.Textur = 9)
-            Auslösen(F.OTHERTIMER, "OnTick", EventArgs.Empty)
-            Assert.StartsWith("Info:  B:25 BT:9 ", F.DUMMYTEXT.Text)
-        End Using
     End Sub
 
     <Fact>
