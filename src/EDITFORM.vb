@@ -157,6 +157,8 @@ Public Class EDITFORM
         ' EDITFORM_Load enables it.
         MYTIMER.Enabled = False
         ShowMain()
+        ' ShowMain returns only once quitting is confirmed, so End stops the process here.
+        End
     End Sub
 
     Private Sub EDITFORM_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
