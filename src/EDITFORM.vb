@@ -36,9 +36,8 @@ Public Class EDITFORM
         Dim DUMMYSpace, i, FTEXTLEN As Integer
 
         CocText.Text = ""
-        OPENDIALOG.ShowDialog()
-        ' An empty file name restores the script to "Default".
-        If OPENDIALOG.FileName = "" Then
+        ' A cancelled dialog or an empty file name restores the script to "Default".
+        If OPENDIALOG.ShowDialog() = DialogResult.Cancel Or OPENDIALOG.FileName = "" Then
             CocText.Text = "Default"
             DummyString = CocText.Text
 
@@ -420,8 +419,7 @@ Public Class EDITFORM
             Exit Sub
         End If
 
-        LOADDIALOG.ShowDialog()
-        If LOADDIALOG.FileName = "" Then
+        If LOADDIALOG.ShowDialog() = DialogResult.Cancel Or LOADDIALOG.FileName = "" Then
             Exit Sub
         End If
 
@@ -457,13 +455,18 @@ Public Class EDITFORM
             Exit Sub
         End If
 
-        SAVEDIALOG.ShowDialog()
-        If SAVEDIALOG.FileName = "" Then
+        If SAVEDIALOG.ShowDialog() = DialogResult.Cancel Or SAVEDIALOG.FileName = "" Then
             Exit Sub
         End If
 
         Cursor = Cursors.WaitCursor
-        SichereLevel(SAVEDIALOG.FileName)
+        Try
+            SichereLevel(SAVEDIALOG.FileName)
+        Catch Fehler As Exception
+            Cursor = Cursors.Default
+            MsgBox("Karte ist NICHT gesichert :-(" & Chr(13) & Fehler.Message, MsgBoxStyle.Information, "Programm-Meldung")
+            Exit Sub
+        End Try
         Cursor = Cursors.Default
 
         DUMMYTEXT.Text = "Karte gesichert ..."

@@ -87,7 +87,9 @@ Module mEditModul
         Dim YL As Integer
 
         TexturShower = New System.Drawing.Bitmap(32, 32)
-        TexturBuffer = New System.Drawing.Bitmap(System.Drawing.Image.FromFile(DateiName))
+        Using Bild As System.Drawing.Image = System.Drawing.Image.FromFile(DateiName)
+            TexturBuffer = New System.Drawing.Bitmap(Bild)
+        End Using
 
         ZähleTex = 0
         StartY = 0
@@ -452,7 +454,8 @@ Module mEditModul
         MaximalTextur = 0
 
         ' File number 1 is also used by LeseLevel and SichereLevel, so only one of these can be
-        ' open at a time.
+        ' open at a time. An error closes it before it goes on to the caller.
+        On Error GoTo Fehler
         FileOpen(1, DateiName, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 
         ' Each record is four fields: file name, width, height and a flag where 0 means False and
@@ -474,7 +477,11 @@ Module mEditModul
         End While
 
         FileClose(1)
+        Exit Sub
 
+Fehler:
+        FileClose(1)
+        Throw Err.GetException()
     End Sub
 
     Public Sub LöscheTexturListe()
@@ -531,7 +538,9 @@ Module mEditModul
     Public Sub SichereLevel(ByVal DateiName As String)
         Dim ZähleBauteil As Integer
 
-        On Error Resume Next
+        ' A write error closes the file and goes on to the caller, so a level not saved is not
+        ' reported as saved.
+        On Error GoTo Fehler
 
         FileOpen(1, DateiName, OpenMode.Output, OpenAccess.Write, OpenShare.Default)
 
@@ -560,6 +569,11 @@ Module mEditModul
         Next ZähleBauteil
 
         FileClose(1)
+        Exit Sub
+
+Fehler:
+        FileClose(1)
+        Throw Err.GetException()
     End Sub
 
 End Module

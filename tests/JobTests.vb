@@ -224,19 +224,36 @@ Public Class JobTests
             Assert.Equal({"10", "20", "30"}, {F.DLightXText.Text, F.DLightYText.Text, F.DLightZText.Text})
             Assert.Equal(Color.FromArgb(10, 20, 30), F.LPIC.BackColor)
             Assert.Equal("Karte geladen ...", F.DUMMYTEXT.Text)
+            Assert.Equal(CByte(12), BauteilBuffer(256))
+            Assert.Equal(Color.FromArgb(10, 20, 30), MYMULTI.Licht)
+            ' A cancelled dialog after that load reads nothing.
+            FloodLev()
+            Modal(Sub() F.Project.MenuItems(2).PerformClick(), Sub(Fenster As Form) Klicke(Fenster, If(Fenster.Text = "Programm-Meldung", "OK", "Cancel")))
         End Using
-        Assert.Equal(CByte(12), BauteilBuffer(256))
-        Assert.Equal(Color.FromArgb(10, 20, 30), MYMULTI.Licht)
+        Assert.Equal(CByte(8), BauteilBuffer(256))
     End Sub
 
     <Fact>
     Public Sub Save_is_hidden_unlicensed_and_writes_light_then_257_cells()
         Neu()
+        Dim Datei As String = NeuerOrdner() & "karte.lev"
+        Dim Meldungen As New List(Of String)
         Using F As New EDITFORM
             Assert.False(F.SaveI.Visible)
             Assert.False(F.SaveI.Enabled)
+            ' Behind the licence: a cancelled dialog after an earlier save writes nothing, and a
+            ' level that can't be written is reported, not shown as saved.
+            F.SAVEDIALOG.FileName = Datei
+            Modal(Sub() F.SaveI.PerformClick(), Sub(Fenster As Form) Klicke(Fenster, If(Fenster.Text = "Programm-Meldung", "OK", "Cancel")))
+            Assert.False(IO.File.Exists(Datei))
+            Modal(Sub() F.SaveI.PerformClick(), Sub(Fenster As Form)
+                                                   Meldungen.Add(Fenster.Text)
+                                                   Bestätige(Datei & IO.Path.DirectorySeparatorChar & "karte.lev")(Fenster)
+                                                   Klicke(Fenster, "Save")
+                                               End Sub)
+            Assert.Equal(3, Meldungen.Count)
+            Assert.NotEqual("Karte gesichert ...", F.DUMMYTEXT.Text)
         End Using
-        Dim Datei As String = NeuerOrdner() & "karte.lev"
         LichtRot = 7
         SichereLevel(Datei)
         Dim Zeilen() As String = IO.File.ReadAllLines(Datei)

@@ -97,8 +97,11 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub Cog_dialog_cancelled_gives_Default()
+    Public Sub Cog_dialog_cancelled_after_a_pick_gives_Default()
+        Dim Ordner As String = NeuerOrdner()
+        IO.File.WriteAllText(Ordner & "door.txt", "")
         Using F As New EDITFORM
+            Modal(Sub() Auslösen(F.CocText, "OnDoubleClick", EventArgs.Empty), Bestätige(Ordner & "door.txt"))
             Modal(Sub() Auslösen(F.CocText, "OnDoubleClick", EventArgs.Empty), Sub(Fenster As Form) Klicke(Fenster, "Cancel"))
             Assert.Equal("Default", F.CocText.Text)
             Assert.Equal("Default", DummyString)
