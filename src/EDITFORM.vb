@@ -392,7 +392,7 @@ Public Class EDITFORM
         ' Cell index in the level arrays is Y*64 + Z*8 + X. The scrollbars limit X and Z to 0..7
         ' and Y to 0..3 (LargeChange 1 makes Maximum reachable), so POSSI runs 0..255 and each
         ' array needs at least 256 entries. Example: Y=1, Z=2, X=3 gives 64+16+3 = 83.
-        POSSI = ((MausZeigerY * 64) + (MausZeigerZ * 8) + (MausZeigerX * 1))
+        POSSI = MausZeigerY * 64 + MausZeigerZ * 8 + MausZeigerX
 
         myString = myString & " B:" & BauteilBuffer(POSSI).ToString
         myString = myString & " BT:" & BauteilTextur(POSSI).ToString

@@ -190,7 +190,7 @@ Module mEditModul
         MYMULTI.ErstelleVertexBuffer(1, 36)
         MYMULTI.ÜbergabeDrawPrimitive(1, MyBegrenzerBuffer, 0, 36)
 
-        Dim Helper As Integer
+        Dim BauteilIndex As Integer
 
         Do
             MYMULTI.StartSynchronisation(False)
@@ -220,24 +220,24 @@ Module mEditModul
                 ' Cell index is X + Z*8 + Y*64, the same order InitPosition fills in. For example
                 ' X=3, Y=1, Z=2 gives 3 + 16 + 64 = 83. Changing either side alone makes clicks
                 ' edit a different cell than the one shown.
-                Helper = (MausZeigerX) * (1) + (MausZeigerZ) * (8) + (MausZeigerY) * (64)
+                BauteilIndex = MausZeigerX + MausZeigerZ * 8 + MausZeigerY * 64
 
                 ' WahlMod True places a building piece with the Dummy values. False sets only the
                 ' script marker fields, so the piece already in that cell stays.
                 If WahlMod = True Then
-                    BauteilBuffer(Helper) = WahlObj
-                    BauteilTextur(Helper) = DummyTextur
-                    BauteilFlagA(Helper) = DummyFlagA
-                    BauteilFlagB(Helper) = DummyFlagB
+                    BauteilBuffer(BauteilIndex) = WahlObj
+                    BauteilTextur(BauteilIndex) = DummyTextur
+                    BauteilFlagA(BauteilIndex) = DummyFlagA
+                    BauteilFlagB(BauteilIndex) = DummyFlagB
 
-                    BauteilPositionXR(Helper) = DummyRX
-                    BauteilPositionYR(Helper) = DummyRY
-                    BauteilPositionZR(Helper) = DummyRZ
+                    BauteilPositionXR(BauteilIndex) = DummyRX
+                    BauteilPositionYR(BauteilIndex) = DummyRY
+                    BauteilPositionZR(BauteilIndex) = DummyRZ
                 Else
-                    BauteilCog(Helper) = DummyString
-                    BauteilCogXR(Helper) = DummyCRX
-                    BauteilCogYR(Helper) = DummyCRY
-                    BauteilCogZR(Helper) = DummyCRZ
+                    BauteilCog(BauteilIndex) = DummyString
+                    BauteilCogXR(BauteilIndex) = DummyCRX
+                    BauteilCogYR(BauteilIndex) = DummyCRY
+                    BauteilCogZR(BauteilIndex) = DummyCRZ
                 End If
                 Beep()
                 ' Cleared right away so one click places only once. The click sets BM outside this
