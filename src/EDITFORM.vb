@@ -221,7 +221,7 @@ Public Class EDITFORM
         Dig.Clear(System.Drawing.Color.Black)
         ' Copies a 32x32 tile from TexturBuffer at the offsets stored for WahlTex. This fills the
         ' 32x32 picture box exactly.
-        Dig.DrawImage(TexturBuffer, 0 + 0, 0 + 0, New System.Drawing.Rectangle(CInt(TexturPotX(WahlTex)), CInt(TexturPotY(WahlTex)), 32, 32), System.Drawing.GraphicsUnit.Pixel)
+        Dig.DrawImage(TexturBuffer, 0, 0, New System.Drawing.Rectangle(CInt(TexturPotX(WahlTex)), CInt(TexturPotY(WahlTex)), 32, 32), System.Drawing.GraphicsUnit.Pixel)
     End Sub
 
     Private Sub TexturScroller_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles TexturScroller.Scroll
