@@ -1,4 +1,3 @@
-Imports MKMULTIWIN.cOTHERUSERREG
 Public Class REGFORM
     Inherits System.Windows.Forms.Form
 
